@@ -6,14 +6,6 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
 
-    Const HTBOTTOM As Integer = &HF
-    Const HTBOTTOMRIGHT As Integer = &H11
-    Const HTLEFT As Integer = &HA
-    Const HTRIGHT As Integer = &HB
-    Const HTTOP As Integer = &HC
-    Const HTTOPLEFT As Integer = &HD
-    Const HTTOPRIGHT As Integer = &HE
-
     'Required by the Windows Form Designer
 
     Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
