@@ -20,6 +20,7 @@ Namespace FastColoredTextBoxNS
         Private ReadOnly undoSteps As New List(Of String)
         Private ReadOnly redoSteps As New List(Of String)
         Private ReadOnly lineMargin As LineNumberMargin
+        Private ReadOnly monoDocument As MonoTextDocument
         Private ReadOnly hoverTip As New ToolTip()
         Private ReadOnly fontCache As New Dictionary(Of FontStyle, Font)
 
@@ -36,16 +37,10 @@ Namespace FastColoredTextBoxNS
         Private batching As Integer
         Private batchChanged As Boolean
         Private restoring As Boolean
-        Private zooming As Boolean
         Private hoverPoint As Point
         Private baseFont As Font
         Private boundFile As String
         Private mZoom As Integer = 100
-        Private mIsChanged As Boolean
-        Private mLanguage As Language = Language.Custom
-        Private mSelectionColor As Color = Color.Blue
-        Private mCaretColor As Color = Color.Black
-        Private mWideCaret As Boolean
         Private mLineNumberColor As Color = Color.Teal
         Private mIndentBackColor As Color = Color.WhiteSmoke
         Private mServiceLinesColor As Color = Color.Silver
@@ -65,10 +60,10 @@ Namespace FastColoredTextBoxNS
         Public Shadows Event TextChanged As EventHandler(Of TextChangedEventArgs)
 
         Public Sub New()
+            monoDocument = MonoTextDocument.Find(Me)
             AcceptsTab = True
             DetectUrls = False
             Font = New Font("Courier New", 9.75F)
-            baseFont = Font
             SyntaxHighlighter = New SyntaxHighlighter()
             lineMargin = New LineNumberMargin(Me)
             Controls.Add(lineMargin)
@@ -88,13 +83,6 @@ Namespace FastColoredTextBoxNS
 
         ''' <summary>True after an edit. The caller sets it False after loading or saving.</summary>
         Public Property IsChanged As Boolean
-            Get
-                Return mIsChanged
-            End Get
-            Set(value As Boolean)
-                mIsChanged = value
-            End Set
-        End Property
 
         Public ReadOnly Property UndoEnabled As Boolean
             Get
@@ -182,7 +170,7 @@ Namespace FastColoredTextBoxNS
             End If
             Dim changed As Range = ChangedLines(lastText, newText)
             lastText = newText
-            mIsChanged = True
+            IsChanged = True
             MyBase.OnTextChanged(e)
             RaiseEvent TextChanged(Me, New TextChangedEventArgs(changed))
             If Not restoring Then
@@ -198,7 +186,7 @@ Namespace FastColoredTextBoxNS
             textTimer.Stop()
             Dim changed As Range = ChangedLines(delayedText, MyBase.Text)
             delayedText = MyBase.Text
-            SyntaxHighlighter.HighlightSyntax(mLanguage, changed)
+            SyntaxHighlighter.HighlightSyntax(Language, changed)
             RaiseEvent TextChangedDelayed(Me, New TextChangedEventArgs(changed))
         End Sub
 
@@ -288,14 +276,7 @@ Namespace FastColoredTextBoxNS
 
 #Region "Styles"
 
-        Public Property Language As Language
-            Get
-                Return mLanguage
-            End Get
-            Set(value As Language)
-                mLanguage = value
-            End Set
-        End Property
+        Public Property Language As Language = Language.Custom
 
         Public ReadOnly Property SyntaxHighlighter As SyntaxHighlighter
 
@@ -304,30 +285,38 @@ Namespace FastColoredTextBoxNS
             If updating = 0 Then
                 savedStart = SelectionStart
                 savedLength = SelectionLength
+                If monoDocument IsNot Nothing Then monoDocument.BeginFormat()
             End If
             updating += 1
         End Sub
 
         Friend Sub EndUpdate()
             updating -= 1
-            If updating = 0 Then
+            If updating > 0 Then Return
+            If monoDocument IsNot Nothing Then
+                monoDocument.EndFormat()
+            Else
                 MyBase.Select(savedStart, savedLength)
-                lineMargin.Invalidate()
             End If
+            lineMargin.Invalidate()
         End Sub
 
-        ''' <summary>Formats characters; an empty colour keeps the one they have.</summary>
+        ''' <summary>Formats characters between BeginUpdate and EndUpdate; an empty colour keeps the one they have.</summary>
         Friend Sub FormatText(start As Integer, length As Integer, foreColor As Color, backColor As Color, style As FontStyle)
+            If Not fontCache.ContainsKey(style) Then fontCache(style) = New Font(Font, style)
+            If monoDocument IsNot Nothing Then
+                monoDocument.Format(start, length, fontCache(style), foreColor, backColor)
+                Return
+            End If
             MyBase.Select(start, length)
             If Not foreColor.IsEmpty Then MyBase.SelectionColor = foreColor
             If Not backColor.IsEmpty Then SelectionBackColor = backColor
-            If Not fontCache.ContainsKey(style) Then fontCache(style) = New Font(Font, style)
             SelectionFont = fontCache(style)
         End Sub
 
         ''' <summary>Styles the whole text again, after the font or colours reset it.</summary>
         Private Sub Rehighlight()
-            If SyntaxHighlighter IsNot Nothing AndAlso TextLength > 0 Then SyntaxHighlighter.HighlightSyntax(mLanguage, Range)
+            If SyntaxHighlighter IsNot Nothing AndAlso TextLength > 0 Then SyntaxHighlighter.HighlightSyntax(Language, Range)
         End Sub
 
         Protected Overrides Sub OnForeColorChanged(e As EventArgs)
@@ -377,34 +366,13 @@ Namespace FastColoredTextBoxNS
 #Region "View"
 
         ''' <summary>Kept only: the RichTextBox paints selections in the system highlight colour.</summary>
-        Public Shadows Property SelectionColor As Color
-            Get
-                Return mSelectionColor
-            End Get
-            Set(value As Color)
-                mSelectionColor = value
-            End Set
-        End Property
+        Public Shadows Property SelectionColor As Color = Color.Blue
 
         ''' <summary>Kept only: the RichTextBox draws its own caret.</summary>
-        Public Property CaretColor As Color
-            Get
-                Return mCaretColor
-            End Get
-            Set(value As Color)
-                mCaretColor = value
-            End Set
-        End Property
+        Public Property CaretColor As Color = Color.Black
 
         ''' <summary>Kept only: the RichTextBox draws its own caret.</summary>
         Public Property WideCaret As Boolean
-            Get
-                Return mWideCaret
-            End Get
-            Set(value As Boolean)
-                mWideCaret = value
-            End Set
-        End Property
 
         Public Property LineNumberColor As Color
             Get
@@ -480,24 +448,20 @@ Namespace FastColoredTextBoxNS
             End Set
         End Property
 
-        Private Sub ApplyZoom()
-            zooming = True
-            Try
-                Font = New Font(baseFont.FontFamily, baseFont.Size * mZoom / 100.0F, baseFont.Style)
-            Finally
-                zooming = False
-            End Try
-        End Sub
+        ''' <summary>Setting it gives the font at 100% zoom; the box shows it scaled by Zoom.</summary>
+        Public Overrides Property Font As Font
+            Get
+                Return MyBase.Font
+            End Get
+            Set(value As Font)
+                baseFont = value
+                ApplyZoom()
+            End Set
+        End Property
 
-        Protected Overrides Sub OnFontChanged(e As EventArgs)
-            MyBase.OnFontChanged(e)
-            If Not zooming Then
-                baseFont = Font
-                If mZoom <> 100 Then
-                    ApplyZoom()
-                    Return
-                End If
-            End If
+        ''' <summary>Shows the font at the zoom, then styles the text again (a new font resets it).</summary>
+        Private Sub ApplyZoom()
+            MyBase.Font = If(mZoom = 100, baseFont, New Font(baseFont.FontFamily, baseFont.Size * mZoom / 100.0F, baseFont.Style))
             fontCache.Clear()
             UpdateMargin()
             Rehighlight()
@@ -509,17 +473,7 @@ Namespace FastColoredTextBoxNS
             Dim digits As Integer = Math.Max(2, LineStarts().Count.ToString().Length)
             Dim width As Integer = TextRenderer.MeasureText(New String("0"c, digits), Font).Width + LineNumberMargin.FoldingWidth
             lineMargin.Width = width
-            Dim documentField As FieldInfo = GetType(TextBoxBase).GetField("document", BindingFlags.NonPublic Or BindingFlags.Instance)
-            If documentField Is Nothing OrElse Not IsHandleCreated Then Return
-            Dim document As Object = documentField.GetValue(Me)
-            Dim leftMargin As FieldInfo = document.GetType().GetField("left_margin", BindingFlags.NonPublic Or BindingFlags.Instance)
-            If leftMargin Is Nothing OrElse CInt(leftMargin.GetValue(document)) = width + 2 Then Return
-            leftMargin.SetValue(document, width + 2)
-            Using g As Graphics = CreateGraphics()
-                document.GetType().GetMethod("RecalculateDocument", BindingFlags.NonPublic Or BindingFlags.Instance,
-                                             Nothing, {GetType(Graphics)}, Nothing).Invoke(document, {g})
-            End Using
-            Invalidate()
+            If monoDocument IsNot Nothing AndAlso IsHandleCreated Then monoDocument.SetLeftMargin(width + 2)
         End Sub
 
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
@@ -543,6 +497,7 @@ Namespace FastColoredTextBoxNS
 #Region "Keys and mouse"
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            hoverTip.Hide(Me)
             If mActiveMenu IsNot Nothing AndAlso mActiveMenu.ProcessKey(e.KeyCode) Then
                 e.Handled = True
                 e.SuppressKeyPress = True
@@ -602,6 +557,11 @@ Namespace FastColoredTextBoxNS
             Dim text As String = MyBase.Text
             If text.Length = 0 Then Return
             Dim index As Integer = GetCharIndexFromPosition(point)
+            ' The nearest character may lie beside the mouse, past the end of a line.
+            Dim charPosition As Point = GetPositionFromCharIndex(index)
+            If index >= text.Length OrElse Not IsWordChar(text(index)) OrElse
+               point.X < charPosition.X OrElse point.X > charPosition.X + Font.Height OrElse
+               point.Y < charPosition.Y OrElse point.Y > charPosition.Y + Font.Height Then Return
             Dim wordStart As Integer = index
             Dim wordEnd As Integer = index
             While wordStart > 0 AndAlso IsWordChar(text(wordStart - 1))
@@ -610,7 +570,6 @@ Namespace FastColoredTextBoxNS
             While wordEnd < text.Length AndAlso IsWordChar(text(wordEnd))
                 wordEnd += 1
             End While
-            If wordEnd = wordStart Then Return
             Dim args As New ToolTipNeededEventArgs(PlaceOfIndex(index), text.Substring(wordStart, wordEnd - wordStart))
             RaiseEvent ToolTipNeeded(Me, args)
             If String.IsNullOrEmpty(args.ToolTipText) AndAlso String.IsNullOrEmpty(args.ToolTipTitle) Then Return

@@ -17,9 +17,9 @@ Public Module Ui
     End Property
 
     ''' <summary>
-    ''' Runs the body on a new STA thread with the main form built and its handle made. The form's
-    ''' Load, which asks for activation first, is not run: the tests begin behind the activation
-    ''' check, with what Form1_Load sets before it (the autocomplete menu, the language box).
+    ''' Runs the body on a new STA thread with the main form built and shown. The form's Load, which
+    ''' asks for activation first, is not run (Mono raises it from CreateControl, marked as done): the tests begin behind the
+    ''' activation check, with what Form1_Load sets before it (the autocomplete menu, the language box).
     ''' </summary>
     Public Sub Run(body As Action(Of Note.Form1))
         Dim failure As Exception = Nothing
@@ -27,8 +27,11 @@ Public Module Ui
                                 Try
                                     Dim f = Main
                                     Dim h = f.Handle
+                                    GetType(Control).GetField("is_created", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, True)
                                     GetType(Note.Form1).GetField("PopupMenu", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, New FastColoredTextBoxNS.AutocompleteMenu(f.RichTextBox1))
                                     f.ComboBox1.SelectedItem = f.ComboBox1.Items(0)
+                                    f.Show()
+                                    Pump(100)
                                     body(f)
                                 Catch ex As Exception
                                     failure = ex
@@ -41,7 +44,7 @@ Public Module Ui
                             End Sub)
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
-        If Not t.Join(120000) Then Throw New TimeoutException("The test's window thread did not end.")
+        If Not t.Join(30000) Then Throw New TimeoutException("The test's window thread did not end.")
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -81,6 +84,19 @@ Public Module Ui
         Return Answer(Function(f) f.Text = caption, Sub(f) Click(f, button))
     End Function
 
+    ''' <summary>
+    ''' Answers the next file dialog (Open or Save As) with the path, as a user types it and clicks
+    ''' Open or Save. Mono's file dialog is given a moment to list its folder first.
+    ''' </summary>
+    Public Function ChooseFile(path As String) As List(Of Form)
+        Return Answer(Function(f) f.GetType().Name = "DialogForm",
+                      Sub(f)
+                          Pump(1200)
+                          All(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = path
+                          Click(f, If(f.Text = "Open", "Open", "Save"))
+                      End Sub)
+    End Function
+
     ''' <summary>Clicks the button whose text (without its access key) or name is the given one.</summary>
     Public Sub Click(f As Form, button As String)
         Dim b = All(f).OfType(Of Button).First(Function(c) c.Text.Replace("&", "") = button OrElse c.Name = button)
@@ -94,7 +110,8 @@ Public Module Ui
 
     ''' <summary>A new temporary file with the given extension and bytes.</summary>
     Public Function TempFile(extension As String, bytes As Byte()) As String
-        Dim p = Path.Combine(Path.GetTempPath(), "note-test-" & Guid.NewGuid().ToString("N") & extension)
+        Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "note-tests")).FullName
+        Dim p = Path.Combine(dir, Guid.NewGuid().ToString("N").Substring(0, 8) & extension)
         File.WriteAllBytes(p, bytes)
         Return p
     End Function
