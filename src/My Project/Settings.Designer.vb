@@ -21,6 +21,16 @@ Namespace My
             End Get
         End Property
 
+        ' Mono writes a Color that still holds its default value as an empty string, which comes
+        ' back as Color.Empty. Assigning each loaded colour again makes it written by its name.
+        Private Sub MySettings_SettingsLoaded(ByVal sender As Object, ByVal e As Global.System.Configuration.SettingsLoadedEventArgs) Handles MyBase.SettingsLoaded
+            For Each value As Global.System.Configuration.SettingsPropertyValue In Me.PropertyValues
+                If TypeOf value.PropertyValue Is Global.System.Drawing.Color Then
+                    value.PropertyValue = value.PropertyValue
+                End If
+            Next
+        End Sub
+
         <Global.System.Configuration.UserScopedSettingAttribute(),
          Global.System.Configuration.DefaultSettingValueAttribute("Default")>
         Public Property Theme() As String
