@@ -1,13 +1,14 @@
 ' Stand-in for the FastColoredTextBox library: the FastColoredTextBox editor control, here a
-' RichTextBox with a line-number margin, its own undo/redo, delayed events, zoom, hover
-' tooltips, autocomplete, find/replace and printing.
+' RichTextBox with a line-number margin, its own undo/redo, plain-text cut/copy/paste, delayed
+' events, zoom, hover tooltips, autocomplete, find/replace and printing.
 '
 ' Values the base box can't show, which this stand-in only keeps:
 ' - CaretColor and WideCaret: the RichTextBox draws its own thin caret in a fixed colour.
 ' - SelectionColor: the highlight behind selected text; the RichTextBox paints selections in the
 '   system highlight colour. (It shadows RichTextBox.SelectionColor, so it never recolours text.)
-' The margin moves the text to the right through Mono's text document. On the .NET Framework
-' there is no such document, and the margin covers the left edge of the text.
+' The margin moves the text to the right through Mono's text document, which also places the
+' caret for the mouse where Mono misplaces it beside the margin. On the .NET Framework there is
+' no such document, and the margin covers the left edge of the text.
 
 Namespace FastColoredTextBoxNS
 
@@ -34,6 +35,8 @@ Namespace FastColoredTextBoxNS
         Private updating As Integer
         Private savedStart As Integer
         Private savedLength As Integer
+        Private reportedStart As Integer
+        Private reportedLength As Integer
         Private batching As Integer
         Private batchChanged As Boolean
         Private restoring As Boolean
@@ -114,6 +117,22 @@ Namespace FastColoredTextBoxNS
             RaiseEvent UndoRedoStateChanged(Me, EventArgs.Empty)
         End Sub
 
+        ''' <summary>Puts the selected text on the clipboard as plain text.</summary>
+        Public Shadows Sub Copy()
+            If SelectionLength > 0 Then Clipboard.SetText(SelectedText)
+        End Sub
+
+        Public Shadows Sub Cut()
+            If SelectionLength = 0 Then Return
+            Copy()
+            ReplaceText(SelectionStart, SelectionLength, "")
+        End Sub
+
+        ''' <summary>Puts the clipboard's plain text in place of the selection, as one undoable change.</summary>
+        Public Shadows Sub Paste()
+            If Clipboard.ContainsText() Then ReplaceText(SelectionStart, SelectionLength, Clipboard.GetText())
+        End Sub
+
         Private Shared Function PopLast(steps As List(Of String)) As String
             Dim last As String = steps(steps.Count - 1)
             steps.RemoveAt(steps.Count - 1)
@@ -180,6 +199,8 @@ Namespace FastColoredTextBoxNS
             textTimer.Stop()
             textTimer.Start()
             UpdateMargin()
+            ' The base box does not tell of the selection an edit moves.
+            If SelectionStart <> reportedStart OrElse SelectionLength <> reportedLength Then OnSelectionChanged(EventArgs.Empty)
         End Sub
 
         Private Sub textTimer_Tick(sender As Object, e As EventArgs) Handles textTimer.Tick
@@ -335,6 +356,8 @@ Namespace FastColoredTextBoxNS
 
         Protected Overrides Sub OnSelectionChanged(e As EventArgs)
             If updating > 0 Then Return
+            reportedStart = SelectionStart
+            reportedLength = SelectionLength
             MyBase.OnSelectionChanged(e)
             selectionTimer.Stop()
             selectionTimer.Start()
@@ -523,6 +546,15 @@ Namespace FastColoredTextBoxNS
                 Case Keys.Control Or Keys.Y, Keys.Control Or Keys.Shift Or Keys.Z
                     Redo()
                     Return True
+                Case Keys.Control Or Keys.X, Keys.Shift Or Keys.Delete
+                    Cut()
+                    Return True
+                Case Keys.Control Or Keys.C, Keys.Control Or Keys.Insert
+                    Copy()
+                    Return True
+                Case Keys.Control Or Keys.V, Keys.Shift Or Keys.Insert
+                    Paste()
+                    Return True
             End Select
             Return MyBase.ProcessCmdKey(msg, keyData)
         End Function
@@ -530,10 +562,13 @@ Namespace FastColoredTextBoxNS
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             If mActiveMenu IsNot Nothing Then mActiveMenu.Close()
             MyBase.OnMouseDown(e)
+            ' A plain click: a shift-click or a double click selects.
+            If e.Button = MouseButtons.Left AndAlso SelectionLength = 0 Then MendMouseCaret(e.Location, False)
         End Sub
 
         Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
             MyBase.OnMouseMove(e)
+            If e.Button = MouseButtons.Left AndAlso Capture Then MendMouseCaret(e.Location, True)
             If e.Location = hoverPoint Then Return
             hoverPoint = e.Location
             hoverTip.Hide(Me)
@@ -547,6 +582,24 @@ Namespace FastColoredTextBoxNS
             hoverTip.Hide(Me)
         End Sub
 
+        ''' <summary>
+        ''' The caret position nearest to pt. With the margin, Mono's box puts the left half of a
+        ''' line's first character after the character; the position before it is nearer there.
+        ''' </summary>
+        Public Overrides Function GetCharIndexFromPosition(pt As Point) As Integer
+            Dim index As Integer = MyBase.GetCharIndexFromPosition(pt)
+            If index = 0 Then Return 0
+            Dim before As Point = GetPositionFromCharIndex(index - 1)
+            Dim after As Point = GetPositionFromCharIndex(index)
+            Return If(before.Y = after.Y AndAlso pt.X * 2 < before.X + after.X, index - 1, index)
+        End Function
+
+        ''' <summary>Mono's mouse puts the caret where the base box's GetCharIndexFromPosition points; moves it where this box's points.</summary>
+        Private Sub MendMouseCaret(point As Point, extend As Boolean)
+            Dim index As Integer = GetCharIndexFromPosition(point)
+            If monoDocument IsNot Nothing AndAlso index <> MyBase.GetCharIndexFromPosition(point) Then monoDocument.MoveCaret(index, extend)
+        End Sub
+
         Private Sub hoverTimer_Tick(sender As Object, e As EventArgs) Handles hoverTimer.Tick
             hoverTimer.Stop()
             ShowHoverToolTip(hoverPoint)
@@ -556,8 +609,10 @@ Namespace FastColoredTextBoxNS
         Private Sub ShowHoverToolTip(point As Point)
             Dim text As String = MyBase.Text
             If text.Length = 0 Then Return
+            ' The character under the point: under Mono GetCharIndexFromPosition gives the nearest caret position, which may follow it.
             Dim index As Integer = GetCharIndexFromPosition(point)
-            ' The nearest character may lie beside the mouse, past the end of a line.
+            If index > 0 AndAlso point.X < GetPositionFromCharIndex(index).X Then index -= 1
+            ' That character may lie beside the mouse, past the end of a line.
             Dim charPosition As Point = GetPositionFromCharIndex(index)
             If index >= text.Length OrElse Not IsWordChar(text(index)) OrElse
                point.X < charPosition.X OrElse point.X > charPosition.X + Font.Height OrElse

@@ -1,8 +1,8 @@
 ' Stand-in for the FastColoredTextBox library: a small bridge to the text document inside Mono's
 ' RichTextBox, reached by reflection. Through it the editor styles text without selecting each
-' stretch (selecting is slow in Mono: seconds for a few thousand words) and moves the text
-' right to make room for its margin. On the .NET Framework there is no such document, and
-' Find returns Nothing.
+' stretch (selecting is slow in Mono: seconds for a few thousand words), moves the text
+' right to make room for its margin and puts the caret where the mouse points. On the .NET
+' Framework there is no such document, and Find returns Nothing.
 
 Namespace FastColoredTextBoxNS
 
@@ -42,6 +42,15 @@ Namespace FastColoredTextBoxNS
             If CInt(field.GetValue(document)) = width Then Return
             field.SetValue(document, width)
             Recalculate(1, CInt(documentType.GetField("lines", Flags).GetValue(document)))
+        End Sub
+
+        ''' <summary>Puts the caret at index as the mouse does: starting a selection there, or with extend moving its end there.</summary>
+        Friend Sub MoveCaret(index As Integer, extend As Boolean)
+            Dim place As Object() = {index, Nothing, Nothing, Nothing}
+            documentType.GetMethod("CharIndexToLineTag", Flags).Invoke(document, place)
+            documentType.GetMethod("PositionCaret", Flags, Nothing, {place(1).GetType(), GetType(Integer)}, Nothing).Invoke(document, {place(1), place(3)})
+            documentType.GetMethod("SetSelectionToCaret", Flags).Invoke(document, {Not extend})
+            documentType.GetMethod("DisplayCaret", Flags).Invoke(document, Nothing)
         End Sub
 
         Friend Sub BeginFormat()

@@ -50,6 +50,9 @@ Public Class EditorTests
                        Ui.Pump(300)
                        Assert.Equal(c.Item4, String.Join("|", f.lblSelection.Text, f.line.Text, f.col.Text, f.lblWords.Text))
                    Next
+                   Drag(f, 0, 0) ' a click on the first character puts the caret before it
+                   Ui.Pump(300)
+                   Assert.Equal("Line 1|Char 1", f.line.Text & "|" & f.col.Text)
                End Sub)
     End Sub
 
@@ -68,11 +71,10 @@ Public Class EditorTests
                    Assert.Equal(("Copied", "two"), (f.lblStatus.Text, Clipboard.GetText()))
                    f.btnCut.PerformClick()
                    Assert.Equal(("Cut", "one ", "two"), (f.lblStatus.Text, box.Text, Clipboard.GetText()))
-                   Drag(f, 2, 2)
                    Assert.All(selectionItems, Sub(i) Assert.False(i.Enabled))
-                   Clipboard.SetText("xy") ' plain text, as copied in another program
+                   Drag(f, 2, 2)
                    f.btnPaste.PerformClick()
-                   Assert.Equal("onxye ", box.Text)
+                   Assert.Equal("ontwoe ", box.Text)
 
                    For Each expected In {"one ", "one two", ""}
                        f.btnUndo.PerformClick()
@@ -139,9 +141,12 @@ Public Class EditorTests
                        f.ComboBox1.SelectedItem = c.Item1
                        box.Text = c.Item2
                        tip.ToolTipTitle = ""
-                       Dim p = box.GetPositionFromCharIndex(c.Item2.IndexOf(c.Item3) + 1)
+                       ' The right half of the word's last character.
+                       Dim last = c.Item2.IndexOf(c.Item3) + c.Item3.Length - 1
+                       Dim p = box.GetPositionFromCharIndex(last)
+                       Dim x = p.X + (box.GetPositionFromCharIndex(last + 1).X - p.X) * 3 \ 4
                        Raise(f, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 0, 0, 0))
-                       Raise(f, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, p.X + 2, p.Y + 3, 0))
+                       Raise(f, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, x, p.Y + 3, 0))
                        Ui.Pump(800)
                        Assert.Equal((c.Item3, c.Item4, c.Item4), (seen.HoveredWord, If(seen.ToolTipTitle, ""), tip.ToolTipTitle))
                        Assert.StartsWith(c.Item5, If(seen.ToolTipText, ""))
