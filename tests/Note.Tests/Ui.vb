@@ -18,8 +18,9 @@ Public Module Ui
 
     ''' <summary>
     ''' Runs the body on a new STA thread with the main form built and shown. The form's Load, which
-    ''' asks for activation first, is not run (Mono raises it from CreateControl, marked as done): the tests begin behind the
-    ''' activation check, with what Form1_Load sets before it (the autocomplete menu, the language box).
+    ''' asks for activation first, is not run (Mono raises it from CreateControl, which is marked as
+    ''' done): the tests begin behind the activation check, with what Form1_Load sets before it (the
+    ''' autocomplete menu, the language box).
     ''' </summary>
     Public Sub Run(body As Action(Of Note.Form1))
         Dim failure As Exception = Nothing
