@@ -28,7 +28,7 @@ Namespace FastColoredTextBoxNS
                         While nextLine < lines.Length
                             Dim height As Single = e.Graphics.MeasureString(lines(nextLine) & " ", printFont, area.Width).Height
                             If y + height > area.Bottom AndAlso y > area.Top Then Exit While
-                            e.Graphics.DrawString(lines(nextLine), printFont, Brushes.Black, New RectangleF(area.Left, y, area.Width, height))
+                            e.Graphics.DrawString(lines(nextLine), printFont, Brushes.Black, New RectangleF(area.Left, y, area.Width, area.Bottom - y))
                             y += height
                             nextLine += 1
                         End While
@@ -41,6 +41,8 @@ Namespace FastColoredTextBoxNS
                         preview.ShowDialog(FindForm())
                     End Using
                 End If
+                ' Prints to the printer: the preview leaves its own controller, which only draws pages.
+                document.PrintController = New StandardPrintController()
                 If settings.ShowPrintDialog Then
                     Using dialog As New PrintDialog()
                         dialog.Document = document

@@ -225,4 +225,31 @@ Public Class EditorTests
                End Sub)
     End Sub
 
+    ''' <summary>Print shows the preview, then the print dialog; OK sends the lines to the default printer, whose cups-pdf queue writes them to ~/PDF.</summary>
+    <Fact>
+    Public Sub PrintAfterThePreviewPutsTheLinesOnPaper()
+        Ui.Run(Sub(f)
+                   Dim started = Date.Now.AddSeconds(-1)
+                   f.RichTextBox1.Text = "first line" & vbLf & "second line"
+                   Dim dialog As List(Of Form) = Nothing
+                   Ui.Answer(Function(x) TypeOf x Is PrintPreviewDialog, Sub(x)
+                                                                           dialog = Ui.Answer(Function(d) d.Text = "Print" AndAlso Not TypeOf d Is PrintPreviewDialog, Sub(d) Ui.Click(d, "OK"))
+                                                                           x.Close()
+                                                                       End Sub)
+                   f.btnPrint.PerformClick()
+                   Assert.Single(dialog)
+                   Dim folder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+                   Dim printed = Function() If(Directory.Exists(folder), Directory.GetFiles(folder, "*.pdf").FirstOrDefault(Function(p) File.GetLastWriteTime(p) >= started), Nothing)
+                   Dim waited = Stopwatch.StartNew()
+                   While printed() Is Nothing AndAlso waited.ElapsedMilliseconds < 20000
+                       Ui.Pump(250)
+                   End While
+                   Assert.True(printed() IsNot Nothing, "no PDF landed in " & folder)
+                   Ui.Pump(500) ' lets cups-pdf finish the file
+                   Dim text = Process.Start(New ProcessStartInfo("pdftotext", """" & printed() & """ -") With {.RedirectStandardOutput = True, .UseShellExecute = False}).StandardOutput.ReadToEnd()
+                   Assert.Contains("first line", text)
+                   Assert.Contains("second line", text)
+               End Sub)
+    End Sub
+
 End Class
