@@ -55,7 +55,7 @@ Partial Class Form1
         Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
         Me.FindToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ReplaceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.StatusStrip = New System.Windows.Forms.StatusStrip()
+        Me.StatusStrip = New Note.AccentStatusStrip()
         Me.lblStatus = New System.Windows.Forms.ToolStripStatusLabel()
         Me.lblDivider = New System.Windows.Forms.ToolStripStatusLabel()
         Me.lblSelection = New System.Windows.Forms.ToolStripStatusLabel()
@@ -578,6 +578,7 @@ Partial Class Form1
         Me.Controls.Add(Me.StatusStrip)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Name = "Form1"
+        Me.Padding = New System.Windows.Forms.Padding(4)
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Untitled - Note"
         Me.pnlHeader.ResumeLayout(False)
@@ -616,7 +617,7 @@ Partial Class Form1
     Friend WithEvents btnMinimize As Button
     Friend WithEvents Timer3 As Timer
     Friend WithEvents ToolTip1 As ToolTip
-    Friend WithEvents StatusStrip As StatusStrip
+    Friend WithEvents StatusStrip As AccentStatusStrip
     Friend WithEvents lblStatus As ToolStripStatusLabel
     Friend WithEvents lblSelection As ToolStripStatusLabel
     Friend WithEvents line As ToolStripStatusLabel

@@ -93,17 +93,42 @@ Public Class OptionsTests
     End Sub
 
     <Fact>
+    Public Sub TheAccentFollowsTheStatusStripAsBuiltAndAfterApply()
+        KeepingSettings(Sub()
+                            Settings.Theme = "Default"
+                            Settings.IsDark = False
+                            Ui.Run(Sub(f)
+                                       Assert.True(f.btnMarkCurrentLine.Checked)
+                                       Assert.Equal(f.StatusStrip.BackColor, f.RichTextBox1.CurrentLineColor)
+                                       Ui.Answer(Function(x) TypeOf x Is Note.Theme, Sub(x)
+                                                                                        Dim t = CType(x, Note.Theme)
+                                                                                        t.rdbPurple.Checked = True
+                                                                                        t.btnApply.PerformClick()
+                                                                                        t.Close()
+                                                                                    End Sub)
+                                       f.btnTheme.PerformClick()
+                                       Assert.Equal(Settings.Purple, f.StatusStrip.BackColor)
+                                       Assert.Equal(Settings.Purple, f.pnlHeader.BackColor)
+                                       Assert.Equal(Settings.Purple, f.RichTextBox1.LineNumberColor)
+                                   End Sub)
+                        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AutoRecoveryWritesTheCopyOffersItBackAndClosingRemovesIt()
         Ui.Run(Sub(f)
                    Dim p = Ui.TempFile(".txt", Text.Encoding.UTF8.GetBytes("saved"))
                    Dim copy = p & "_$autorecovery$_"
-                   f.LastPath = p
                    f.IsAutoSaveEnabled = True
                    f.RichTextBox1.Text = "unsaved work"
                    f.tmrAutoSave.Interval = 200
-                   f.tmrAutoSave.Enabled = True
-                   Ui.Pump(500)
-                   f.tmrAutoSave.Enabled = False
+                   For Each document In {"", p} ' no file yet, then a file: no tick leaves its window open
+                       f.LastPath = document
+                       f.tmrAutoSave.Enabled = True
+                       Ui.Pump(500)
+                       f.tmrAutoSave.Enabled = False
+                       Assert.Empty(Application.OpenForms.OfType(Of Note.Autorecoversave)())
+                   Next
                    Assert.True(File.Exists(copy))
                    Assert.True(File.GetAttributes(copy).HasFlag(FileAttributes.ReadOnly))
                    Assert.Equal("unsaved work", File.ReadAllText(copy))
@@ -216,6 +241,9 @@ Public Class OptionsTests
                                  End Using
                              End Function
                    Assert.Equal(png(Global.Note.My.Resources.window), png(f.btnMaximize.Image))
+                   For Each edge In {New Point(f.ClientSize.Width - 2, 300), New Point(2, 300), New Point(400, 2), New Point(400, f.ClientSize.Height - 2)}
+                       Assert.Null(f.GetChildAtPoint(edge)) ' the resize band is the form's own
+                   Next
                    f.btnMaximize.PerformClick()
                    Assert.Equal(png(Global.Note.My.Resources.windows2), png(f.btnMaximize.Image))
                    Ui.Pump(500)
