@@ -506,6 +506,7 @@ Partial Public Class Form1
     Private Sub tmrAutoSave_Tick(sender As Object, e As EventArgs) Handles tmrAutoSave.Tick
         Dim saving As New Autorecoversave
         saving.Show()
+        ' Mono ignores the Close in its Load while a modal dialog runs, and keeps it in OpenForms.
         saving.Dispose()
     End Sub
 
