@@ -66,6 +66,7 @@ Namespace FastColoredTextBoxNS
             monoDocument = MonoTextDocument.Find(Me)
             AcceptsTab = True
             DetectUrls = False
+            HideSelection = False
             Font = New Font("Courier New", 9.75F)
             SyntaxHighlighter = New SyntaxHighlighter()
             lineMargin = New LineNumberMargin(Me)

@@ -66,14 +66,14 @@ Namespace FastColoredTextBoxNS
             Return If(m.Groups("range").Success, m.Groups("range"), m)
         End Function
 
-        ''' <summary>Gives the range the box's plain colours and font.</summary>
+        ''' <summary>Gives the range the box's text colour and font, and no back colour of its own, so selections show.</summary>
         Friend Sub ClearStyle()
             Dim first As Integer = StartIndex
             Dim length As Integer = Text.Length
             If length = 0 Then Return
             tb.BeginUpdate()
             Try
-                tb.FormatText(first, length, tb.ForeColor, tb.BackColor, FontStyle.Regular)
+                tb.FormatText(first, length, tb.ForeColor, Color.Empty, FontStyle.Regular)
             Finally
                 tb.EndUpdate()
             End Try

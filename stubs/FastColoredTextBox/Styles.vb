@@ -1,6 +1,6 @@
 ' Stand-in for the FastColoredTextBox library: Style and TextStyle, the colours and font style
-' given to stretches of text. A background brush shows only where the base RichTextBox paints
-' character backgrounds; under Mono it does not, and the brush is only kept.
+' given to stretches of text. A background brush gives the characters a back colour of their own,
+' which Mono paints over its selection highlight.
 
 Namespace FastColoredTextBoxNS
 

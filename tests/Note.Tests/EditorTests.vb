@@ -182,6 +182,35 @@ Public Class EditorTests
                End Sub)
     End Sub
 
+    ''' <summary>How many pixels of the highlight colour the box paints behind the character at index.</summary>
+    Private Shared Function HighlightBehind(box As FastColoredTextBox, index As Integer) As Integer
+        Using shot As New Bitmap(box.Width, box.Height)
+            box.DrawToBitmap(shot, New Rectangle(Point.Empty, box.Size))
+            Dim at = box.GetPositionFromCharIndex(index)
+            Return Enumerable.Range(at.X, 6).Sum(Function(x) Enumerable.Range(at.Y, box.Font.Height).Count(Function(y) shot.GetPixel(x, y).ToArgb() = SystemColors.Highlight.ToArgb()))
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub SelectedTextShowsHighlightedAfterTheRestyleAndWhileFindHasTheFocus()
+        Ui.Run(Sub(f)
+                   Dim box = f.RichTextBox1
+                   f.ComboBox1.SelectedItem = "Language: HTML"
+                   box.Text = "<b>abc def</b>"
+                   Ui.Pump(300)
+                   Assert.NotEqual(ColorAt(f, 1), ColorAt(f, 3)) ' the tag keeps its colour
+                   box.Focus()
+                   box.Select(7, 3)
+                   Ui.Pump(300) ' the delayed restyle
+                   Assert.True(HighlightBehind(box, 8) > 0, "the selection is not painted")
+                   Assert.Equal(0, HighlightBehind(box, 4))
+                   f.btnFind.PerformClick()
+                   Ui.Pump(300)
+                   Assert.False(box.Focused)
+                   Assert.True(HighlightBehind(box, 8) > 0, "the selection is hidden while Find has the focus")
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub FindAndReplaceFromTheToolbar()
         Ui.Run(Sub(f)
