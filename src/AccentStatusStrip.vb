@@ -2,7 +2,7 @@
 ''' Form1's status strip, whose colour the window's accent follows. Mono's StatusStrip keeps its
 ''' own BackColor and never raises BackColorChanged; this one raises it whenever the colour changes,
 ''' as Windows does, so Form1's StatusStrip_BackColorChanged runs. (On Windows the base raises it
-''' too, so the handler, which only copies the colour, runs twice there.)
+''' too, so the handler runs twice there and applies the same colour again.)
 ''' </summary>
 Public Class AccentStatusStrip
     Inherits StatusStrip

@@ -66,7 +66,7 @@ Namespace FastColoredTextBoxNS
             Return If(m.Groups("range").Success, m.Groups("range"), m)
         End Function
 
-        ''' <summary>Gives the range the box's text colour and font, and no back colour of its own, so selections show.</summary>
+        ''' <summary>Gives the range the box's text colour and font. It sets no back colour: Mono paints one over the selection highlight.</summary>
         Friend Sub ClearStyle()
             Dim first As Integer = StartIndex
             Dim length As Integer = Text.Length
