@@ -189,15 +189,23 @@ Partial Public Class Form1
             StatusStrip.BackColor = Color.FromArgb(104, 33, 122)
         End If
         If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
-            lblStatus.Text = "Writing File..."
-            ' Encoding.Unicode writes the file as UTF-16 little-endian.
-            RichTextBox1.SaveToFile(SaveFileDialog1.FileName, System.Text.Encoding.Unicode)
-            lblStatus.Text = "Item Saved"
-            RichTextBox1.SyntaxHighlighter.HighlightSyntax(RichTextBox1.Language, RichTextBox1.Range)
-            If IsThemeDefault = True Then
-                ' Orange marks a finished save.
-                StatusStrip.BackColor = Color.FromArgb(202, 81, 0)
-            End If
+            Try
+                lblStatus.Text = "Writing File..."
+                ' Encoding.Unicode writes the file as UTF-16 little-endian.
+                RichTextBox1.SaveToFile(SaveFileDialog1.FileName, System.Text.Encoding.Unicode)
+                lblStatus.Text = "Item Saved"
+                RichTextBox1.SyntaxHighlighter.HighlightSyntax(RichTextBox1.Language, RichTextBox1.Range)
+                If IsThemeDefault = True Then
+                    ' Orange marks a finished save.
+                    StatusStrip.BackColor = Color.FromArgb(202, 81, 0)
+                End If
+            Catch ex As Exception
+                lblStatus.Text = "Error. Error Code - ERR_SAVFL_AS"
+                MessageBox.MessageBoxX.MsgBoxX("Error occurred. Error Code - ERR_SAVFL_AS. Error Message: " + ex.Message, "Error", MessageBox.MessageBoxX.MessageBoxXButtons.OK, MessageBox.MessageBoxX.MessageBoxXIcon.Error, 0.17D, 0.17D)
+                If IsThemeDefault = True Then
+                    StatusStrip.BackColor = Color.FromArgb(0, 122, 204)
+                End If
+            End Try
         Else
             lblStatus.Text = "Cancelled"
             If IsThemeDefault = True Then

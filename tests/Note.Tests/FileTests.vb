@@ -97,6 +97,14 @@ Public Class FileTests
                    Assert.Equal("locked", Encoding.Unicode.GetString(bytes, 2, bytes.Length - 2))
                    Assert.Equal("locked", File.ReadAllText(src))
                    File.SetAttributes(src, FileAttributes.Normal)
+
+                   ' A write that fails (the device is full) is reported, not thrown.
+                   Ui.ChooseFile("/dev/full")
+                   Ui.Press("Save", "OK")
+                   Dim reported = Ui.Press("Error", "OK")
+                   f.btnSaveAs.PerformClick()
+                   Assert.Single(reported)
+                   Assert.Equal("Error. Error Code - ERR_SAVFL_AS", f.lblStatus.Text)
                End Sub)
     End Sub
 
