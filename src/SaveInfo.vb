@@ -14,7 +14,11 @@ Public Class SaveInfo
         For Each Sk In subKeys
             If (Not String.IsNullOrEmpty(Sk) AndAlso Sk.CompareTo(fileExtension) = 0) Then
                 key = Sk
-                Dim value As String = Registry.ClassesRoot.OpenSubKey(key).GetValue("").ToString()
+                Dim value As String
+                ' A key with no default value gives an empty type.
+                Using extKey As RegistryKey = Registry.ClassesRoot.OpenSubKey(key)
+                    value = extKey.GetValue("", String.Empty).ToString()
+                End Using
 
                 If (value.Length = 0) Then
                     Exit For
@@ -57,6 +61,8 @@ Public Class SaveInfo
         Dim InfoN As New FileInfo(My.Computer.FileSystem.SpecialDirectories.Temp & "/" & FileN & ".tmp")
         NInf = InfoN
         lblNSize.Text = Str(InfoN.Length + 1L) & " bytes"
+        ' The copied attributes may include read-only, which Delete refuses.
+        File.SetAttributes(My.Computer.FileSystem.SpecialDirectories.Temp & "/" & FileN & ".tmp", FileAttributes.Normal)
         File.Delete(My.Computer.FileSystem.SpecialDirectories.Temp & "/" & FileN & ".tmp")
         Return Nothing
     End Function

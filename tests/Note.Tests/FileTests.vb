@@ -110,8 +110,11 @@ Public Class FileTests
 
     <Fact>
     Public Sub SaveInfoShowsLocationSizesAndTheChange()
+        ' The file's extension is registered with no type name.
+        Dim ext = ".note" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(ext).Close()
         Ui.Run(Sub(f)
-                   Dim p = Ui.TempFile(".txt", Encoding.ASCII.GetBytes("0123456789"))
+                   Dim p = Ui.TempFile(ext, Encoding.ASCII.GetBytes("0123456789"))
                    Ui.ChooseFile(p)
                    f.btnOpenFile.PerformClick()
                    f.RichTextBox1.Text = "01234"
@@ -132,6 +135,7 @@ Public Class FileTests
                    Assert.Equal("File size decreased by 3 bytes", shown(2).Text)
                    Assert.Equal(Color.Green, shown(2).ForeColor)
                End Sub)
+        Microsoft.Win32.Registry.ClassesRoot.DeleteSubKey(ext)
     End Sub
 
 End Class
