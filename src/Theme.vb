@@ -117,7 +117,6 @@ Public Class Theme
             My.Settings.MaxOnStart = False
         End If
 
-        My.Settings.Save()
         If defaultMode Then
             ' Default uses the fixed colour 0,122,204 rather than the preview, because the preview
             ' panel shows white for Default.
@@ -136,6 +135,7 @@ Public Class Theme
             My.Settings.IsStatusBarHidden = False
             Form1.StatusStrip.Visible = True
         End If
+        My.Settings.Save()
 
         Form1.CheckRichTextBoxColoring()
         Form1.CheckRichTextBoxCaret()
@@ -272,8 +272,9 @@ Public Class Theme
     Private Sub txtrecoveryfrequency_KeyDown(sender As Object, e As KeyEventArgs) Handles txtrecoveryfrequency.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Only Enter commits. Text that is empty or holds anything but digits and spaces is
-            ' ignored, and the setting keeps its value.
-            If Regex.IsMatch(txtrecoveryfrequency.Text, "^[0-9 ]+$") Then
+            ' ignored, and the setting keeps its value. So is zero, which no timer takes, and a
+            ' number of seconds whose milliseconds do not fit an Integer.
+            If Regex.IsMatch(txtrecoveryfrequency.Text, "^[0-9 ]+$") AndAlso Val(txtrecoveryfrequency.Text) >= 1 AndAlso Val(txtrecoveryfrequency.Text) <= Integer.MaxValue \ 1000 Then
                 ' Seconds to milliseconds. For example, 45 becomes 45000.
                 My.Settings.RecoveryFrequency = Convert.ToInt32(txtrecoveryfrequency.Text) * 1000
                 CaculateFrequency()

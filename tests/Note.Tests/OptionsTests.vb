@@ -73,7 +73,7 @@ Public Class OptionsTests
                                                                                         Assert.True(t.rdbPurple.Checked)
                                                                                         t.rdbDefault.Checked = True
                                                                                         t.btnApply.PerformClick()
-                                                                                        For Each typed In {"4x", ""}
+                                                                                        For Each typed In {"4x", "", "0"}
                                                                                             t.txtrecoveryfrequency.Text = typed
                                                                                             PressEnter(t.txtrecoveryfrequency)
                                                                                         Next
