@@ -102,6 +102,7 @@ Partial Public Class Form1
                     ch.Dispose()
                     Exit Sub
                 End If
+                ch.Dispose()
             End If
             ' The purple strip marks that an open is in progress. It applies only to the default
             ' theme, because other themes keep their own strip color.
@@ -160,7 +161,7 @@ Partial Public Class Form1
                     ComboBox1.SelectedIndex = 4
                 ElseIf extension.Contains(".txt") Then
                     ComboBox1.SelectedIndex = 0
-                ElseIf extension.Contains(".cs") Then
+                ElseIf extension.Contains(".cs") AndAlso Not extension.Contains(".css") Then
                     ComboBox1.SelectedIndex = 2
                 ElseIf extension.Contains(".vb") Then
                     ComboBox1.SelectedIndex = 3
@@ -326,7 +327,7 @@ Partial Public Class Form1
                 End Try
                 Try
                     'Initiates the Command Line Options
-                    If My.Application.CommandLineArgs.Count > 0 Then
+                    If My.Application.CommandLineArgs.Count = 1 Then
                         SplashScreen1.lblStatus.Text = "Reading File..."
                         ' Reads the first command-line argument as the document, using the same
                         ' encoding detection as the open dialog.
@@ -350,7 +351,7 @@ Partial Public Class Form1
                             ComboBox1.SelectedIndex = 4
                         ElseIf extension.Contains(".txt") Then
                             ComboBox1.SelectedIndex = 0
-                        ElseIf extension.Contains(".cs") Then
+                        ElseIf extension.Contains(".cs") AndAlso Not extension.Contains(".css") Then
                             ComboBox1.SelectedIndex = 2
                         ElseIf extension.Contains(".vb") Then
                             ComboBox1.SelectedIndex = 3
@@ -363,8 +364,10 @@ Partial Public Class Form1
                         End If
                         ' Auto-save is turned on only when a file came from the command line.
                         IsAutoSaveEnabled = True
-                    ElseIf My.Application.CommandLineArgs.Count > 1 Then
+                    ElseIf My.Application.CommandLineArgs.Count > 1 AndAlso LastPath = Nothing Then
                         'Enable opening of multiple files using CommandLine Arguments. Each element of commandline is ONE file
+                        ' Each new window runs this Load too, with its LastPath already set, so it
+                        ' opens nothing more and keeps its title.
                         For Each arg In My.Application.CommandLineArgs
                             Dim nwFm As New Form1()
                             Dim fileEncoding As Encoding = GetFileEncoding(arg)
@@ -380,28 +383,28 @@ Partial Public Class Form1
                             Dim extension As String = System.IO.Path.GetExtension(arg)
                             extension = extension.ToLower()
                             If extension.Contains(".htm") Then
-                                ComboBox1.SelectedIndex = 1
+                                nwFm.ComboBox1.SelectedIndex = 1
                             ElseIf extension.Contains(".php") Then
-                                ComboBox1.SelectedIndex = 5
+                                nwFm.ComboBox1.SelectedIndex = 5
                             ElseIf extension.Contains(".sql") Then
-                                ComboBox1.SelectedIndex = 4
+                                nwFm.ComboBox1.SelectedIndex = 4
                             ElseIf extension.Contains(".txt") Then
-                                ComboBox1.SelectedIndex = 0
-                            ElseIf extension.Contains(".cs") Then
-                                ComboBox1.SelectedIndex = 2
+                                nwFm.ComboBox1.SelectedIndex = 0
+                            ElseIf extension.Contains(".cs") AndAlso Not extension.Contains(".css") Then
+                                nwFm.ComboBox1.SelectedIndex = 2
                             ElseIf extension.Contains(".vb") Then
-                                ComboBox1.SelectedIndex = 3
+                                nwFm.ComboBox1.SelectedIndex = 3
                             ElseIf extension.Contains(".js") Then
-                                ComboBox1.SelectedIndex = 6
+                                nwFm.ComboBox1.SelectedIndex = 6
                             ElseIf extension.Contains(".lua") Then
-                                ComboBox1.SelectedIndex = 8
+                                nwFm.ComboBox1.SelectedIndex = 8
                             ElseIf extension.Contains(".xml") Then
-                                ComboBox1.SelectedIndex = 7
+                                nwFm.ComboBox1.SelectedIndex = 7
                             End If
                         Next
                         SplashScreen1.lblStatus.Text = "Done"
                         Me.Close()
-                    Else
+                    ElseIf LastPath = Nothing Then
                         Me.Text = "Untitled - Note"
                     End If
                 Catch ex As Exception
@@ -606,7 +609,8 @@ Partial Public Class Form1
             PopupMenu.Items.Font = New Font("Century Gothic", 10, FontStyle.Regular)
             PopupMenu.Items.BackColor = Color.White
         Else
-            Dim popupmnu As New AutocompleteMenu(RichTextBox1)
+            ' Removing empties the menu, so it offers nothing until HTML fills it again.
+            PopupMenu.Items.SetAutocompleteItems(New List(Of AutocompleteItem)())
         End If
         Return Nothing
     End Function
@@ -624,6 +628,7 @@ Partial Public Class Form1
                 e.Cancel = True
             End If
             chng.Dispose()
+            If e.Cancel Then Exit Sub
         End If
         Try
             ' Same recovery-copy cleanup as when opening. The error from a missing copy is
@@ -634,9 +639,9 @@ Partial Public Class Form1
             ' do nothing. if file doesnt exist, it will throw an error.
         End Try
         Try
-            ' Resets the document's attributes to Normal, clearing read-only. Errors, for example
-            ' from an empty LastPath, are ignored.
-            SetAttr(LastPath, FileAttribute.Normal)
+            ' Puts back the document's attributes as recorded at open and applied at save, read-only
+            ' included. Errors, for example from an empty LastPath, are ignored.
+            SetAttr(LastPath, FileProps)
         Catch ex As Exception
             'do nothing if it cant set attribute normal
         End Try

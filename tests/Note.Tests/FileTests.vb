@@ -31,6 +31,8 @@ Public Class FileTests
                        Assert.Equal("select 1", f.RichTextBox1.Text)
                        Assert.Equal(entry(1), f.ComboBox1.SelectedItem)
                        Assert.Equal(FileAttributes.ReadOnly, File.GetAttributes(p))
+                       f.Close()
+                       Assert.Equal(FileAttributes.ReadOnly, File.GetAttributes(p))
                        File.SetAttributes(p, FileAttributes.Normal)
                    End Sub)
         Next
