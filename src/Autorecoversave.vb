@@ -41,15 +41,15 @@ Public Class Autorecoversave
 
                             ' Read-only is set only after writing, since it would block the write.
                             IO.File.SetAttributes(.LastPath & "_$autorecovery$_", attributes2)
+                            Form1.AutoRecoveryFileCount += 1
+                            .lblStatus.Text = "Auto Recovery File Saved (" & Form1.AutoRecoveryFileCount.ToString & "x)"
                         Catch ex As Exception
                             Form1.lblStatus.Text = ex.Message
                             Form1.lblSavingAutoRecovery.Visible = False
                             MsgBox("Couldn't save auto recovery file (EN1). Details: " & ex.Message, MsgBoxStyle.Critical, "Auto Recovery File Not Saved")
                         End Try
-                        ' This also runs after the inner Catch, so the count rises and the timer
-                        ' resumes even if the write failed.
-                        Form1.AutoRecoveryFileCount += 1
-                        .lblStatus.Text = "Auto Recovery File Saved (" & Form1.AutoRecoveryFileCount.ToString & "x)"
+                        ' This also runs after the inner Catch, so the timer resumes even if the
+                        ' write failed; only a write counts.
                         .lblSavingAutoRecovery.Visible = False
                         .tmrAutoSave.Enabled = True
                     End If

@@ -212,7 +212,7 @@ Partial Public Class Form1
                     ElseIf e.HoveredWord.ToLower = "header" Then
                         e.ToolTipText = "The <header> tag specifies a header for a document or section."
                         Return
-                    ElseIf e.HoveredWord.ToLower = "h" Then
+                    ElseIf e.HoveredWord.ToLower Like "h[1-6]" Then
                         ' Lowercasing here makes "H1" count as well. Earlier tests in this method
                         ' ran on the original casing, so this affects only the check just below.
                         line = line.ToLower()

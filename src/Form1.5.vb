@@ -385,6 +385,7 @@ Partial Public Class Form1
         Dim backColor As Color = StatusStrip.BackColor
         Dim backBrush As SolidBrush = New SolidBrush(backColor)
         e.Graphics.FillRectangle(backBrush, rect)
+        backBrush.Dispose()
         ' DrawRectangle covers Width+1 by Height+1 pixels, so shrinking the rectangle by one keeps
         ' the border inside the tooltip bounds.
         rect.Size -= New Size(1, 1)
@@ -397,6 +398,7 @@ Partial Public Class Form1
         sf.LineAlignment = StringAlignment.Center
         sf.Alignment = StringAlignment.Center
         e.Graphics.DrawString(e.ToolTipText, e.Font, Brushes.White, e.Bounds, sf) 'end of setting up tooltip
+        sf.Dispose()
     End Sub
 
     Private Sub lblHeader_DoubleClick(sender As Object, e As EventArgs)

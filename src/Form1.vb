@@ -328,6 +328,10 @@ Partial Public Class Form1
                         ' This removes every asterisk from the title, the marker for unsaved
                         ' changes.
                         Me.Text = Me.Text.Replace("*", "")
+                        ' Orange marks a finished save on the default theme.
+                        If IsThemeDefault = True Then
+                            StatusStrip.BackColor = Color.FromArgb(CInt(CByte(202)), CInt(CByte(81)), CInt(CByte(0)))
+                        End If
                     Else
                         ' A read-only file is never overwritten. The save is sent to Save As
                         ' instead.
@@ -340,11 +344,6 @@ Partial Public Class Form1
                         StatusStrip.BackColor = Color.FromArgb(0, 122, 204)
                     End If
                 End Try
-                ' This runs whether or not the write above failed. On the default theme it leaves
-                ' the bar orange after an attempted save.
-                If IsThemeDefault = True Then
-                    StatusStrip.BackColor = Color.FromArgb(CInt(CByte(202)), CInt(CByte(81)), CInt(CByte(0)))
-                End If
                 RichTextBox1.Refresh()
                 ' The whole range is highlighted again so colouring matches the saved text.
                 RichTextBox1.SyntaxHighlighter.HighlightSyntax(RichTextBox1.Language, RichTextBox1.Range)
