@@ -98,11 +98,10 @@ Partial Public Class Form1
                 Dim ch As New Changes()
                 ch.IsNotExit = True
                 ch.ShowDialog()
+                ch.Dispose()
                 If ch.IsCancel Then
-                    ch.Dispose()
                     Exit Sub
                 End If
-                ch.Dispose()
             End If
             ' The purple strip marks that an open is in progress. It applies only to the default
             ' theme, because other themes keep their own strip color.
