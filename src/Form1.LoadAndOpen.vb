@@ -662,7 +662,7 @@ Partial Public Class Form1
     ''' Every change of SelectedIndex lands here, including the ones set in code from the file
     ''' extension.
     ''' </summary>
-    Private Sub ToolStripComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         '				Starts the Change in Language Processing							Starts the Change in Language Processing
         changelang()
     End Sub

@@ -5,19 +5,18 @@ Partial Public Class Form1
     ''' Renderer that draws tool strips and menus with the ProfessionalColorTable subclass below, so
     ''' every color it paints comes from that table.
     ''' </summary>
-    Class CstmToolStripR : Inherits ToolStripProfessionalRenderer
+    Class CustomToolStripRenderer : Inherits ToolStripProfessionalRenderer
         Sub New()
             ' The color table can only be passed to the base constructor, so it is fixed for the
             ' renderer's lifetime; a different palette needs a new renderer instance.
-            MyBase.New(New CustomToolStripRenderer)
+            MyBase.New(New CustomColorTable)
         End Sub
     End Class
 
     ''' <summary>
-    ''' A color table, not a renderer. Properties not overridden here keep the base
-    ''' ProfessionalColorTable values.
+    ''' Properties not overridden here keep the base ProfessionalColorTable values.
     ''' </summary>
-    Class CustomToolStripRenderer
+    Class CustomColorTable
 
         Inherits ProfessionalColorTable
 

@@ -516,11 +516,11 @@ Partial Public Class Form1
 
 #Region "Tray Stuff"
 
-    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles btnNotifyIconExit.Click
+    Private Sub btnNotifyIconExit_Click(sender As Object, e As EventArgs) Handles btnNotifyIconExit.Click
         Application.Exit()
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles btnShow.Click
+    Private Sub btnShow_Click(sender As Object, e As EventArgs) Handles btnShow.Click
         Try
             Me.Show()
             Me.BringToFront()

@@ -129,7 +129,7 @@ Partial Public Class Form1
             ' classes and not by the default style.
             Me.ContextMenuStrip1.Renderer = New MyRenderer()
             Me.ContextMenuStrip2.Renderer = New MyRenderer()
-            Me.ToolStrip1.Renderer = New CstmToolStripR()
+            Me.ToolStrip1.Renderer = New CustomToolStripRenderer()
 
         Catch ex As Exception
             ' If setup fails, the user is told, and the application restarts instead of running

@@ -53,9 +53,9 @@ Public Class SaveInfo
     End Sub
     Public Function CalculateNewfileSize()
         Dim FileN As String = Path.GetFileName(FileLocation)
-        Dim TemporaryDirSettings As New StreamWriter(My.Computer.FileSystem.SpecialDirectories.Temp & "/" & FileN & ".tmp", False)
-        TemporaryDirSettings.WriteLine(Form1.RichTextBox1.Text)
-        TemporaryDirSettings.Close()
+        Dim TempFileWriter As New StreamWriter(My.Computer.FileSystem.SpecialDirectories.Temp & "/" & FileN & ".tmp", False)
+        TempFileWriter.WriteLine(Form1.RichTextBox1.Text)
+        TempFileWriter.Close()
         Dim Info As New FileInfo(FileLocation)
         File.SetAttributes(My.Computer.FileSystem.SpecialDirectories.Temp & "/" & FileN & ".tmp", Info.Attributes)
         Dim InfoN As New FileInfo(My.Computer.FileSystem.SpecialDirectories.Temp & "/" & FileN & ".tmp")

@@ -10,7 +10,7 @@ Public Class Theme
             My.Settings.Temp = ColorDialog1.Color
         End If
     End Sub
-    Private Sub RadioButton7_CheckedChanged(sender As Object, e As EventArgs) Handles rdbCustom.CheckedChanged
+    Private Sub rdbCustom_CheckedChanged(sender As Object, e As EventArgs) Handles rdbCustom.CheckedChanged
         If rdbCustom.Checked Then
             btnChooseColor.Enabled = True
             ' Switching to Custom shows the saved custom colour, not a pick left over from earlier
@@ -32,7 +32,7 @@ Public Class Theme
         Form1.tmrAutoSave.Interval = My.Settings.RecoveryFrequency
     End Sub
 
-    Private Sub Options_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Theme_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ColorDialog1.Color = My.Settings.Custom
         ' Nothing gives the default Color, so no preview from an earlier opening carries over.
         My.Settings.Temp = Nothing
@@ -78,7 +78,7 @@ Public Class Theme
         Fade.FadeIn(Me, 0.08)
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnApply.Click
+    Private Sub btnApply_Click(sender As Object, e As EventArgs) Handles btnApply.Click
         ' Nothing is False for a Boolean, so only the Default branch turns this on.
         Dim defaultMode As Boolean = Nothing
 
