@@ -20,14 +20,9 @@ Public Class Autorecoversave
                             .lblSavingAutoRecovery.Visible = True
                             If IO.File.Exists(.LastPath & "_$autorecovery$_") Then
 
-                                Dim attributes As IO.FileAttributes
-                                attributes = New IO.FileAttributes
-                                attributes = IO.FileAttributes.Normal Or IO.FileAttributes.Hidden
-
-
                                 ' A previous save left the file read-only, and Delete fails on
                                 ' read-only files, so the attributes are reset first.
-                                IO.File.SetAttributes(.LastPath & "_$autorecovery$_", attributes)
+                                IO.File.SetAttributes(.LastPath & "_$autorecovery$_", IO.FileAttributes.Normal Or IO.FileAttributes.Hidden)
 
                                 IO.File.Delete(.LastPath & "_$autorecovery$_")
 
@@ -35,12 +30,8 @@ Public Class Autorecoversave
 
                             My.Computer.FileSystem.WriteAllText(.LastPath & "_$autorecovery$_", .RichTextBox1.Text, False, System.Text.Encoding.UTF8)
 
-                            Dim attributes2 As IO.FileAttributes
-                            attributes2 = New IO.FileAttributes
-                            attributes2 = IO.FileAttributes.ReadOnly Or IO.FileAttributes.NotContentIndexed Or IO.FileAttributes.Temporary Or IO.FileAttributes.Hidden
-
                             ' Read-only is set only after writing, since it would block the write.
-                            IO.File.SetAttributes(.LastPath & "_$autorecovery$_", attributes2)
+                            IO.File.SetAttributes(.LastPath & "_$autorecovery$_", IO.FileAttributes.ReadOnly Or IO.FileAttributes.NotContentIndexed Or IO.FileAttributes.Temporary Or IO.FileAttributes.Hidden)
                             Form1.AutoRecoveryFileCount += 1
                             .lblStatus.Text = "Auto Recovery File Saved (" & Form1.AutoRecoveryFileCount.ToString & "x)"
                         Catch ex As Exception

@@ -14,7 +14,7 @@ Partial Public Class Form1
             If Not String.IsNullOrEmpty(e.HoveredWord) Then
                 ' Only the text of the line under the mouse is searched. A tag whose "<" sits on
                 ' an earlier line cannot satisfy the test below.
-                Dim line As String = RichTextBox1.GetLineText(e.Place.iLine).ToString
+                Dim line As String = RichTextBox1.GetLineText(e.Place.iLine)
                 ' Removing spaces lets "< div >" and "</ div>" match the "<div" and "</div>" tests
                 ' below. Only the space character is removed; tabs and other whitespace stay in
                 ' the line.

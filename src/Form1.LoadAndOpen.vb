@@ -139,7 +139,7 @@ Partial Public Class Form1
                 GC.GetTotalMemory(True)
                 lblStatus.Text = "File Is Ready..."
                 'edit form title
-                Me.Text = IO.Path.GetFileName(OpenFileDialog1.FileName).ToString() & " - Note"
+                Me.Text = IO.Path.GetFileName(OpenFileDialog1.FileName) & " - Note"
                 If IsReadOnly = True Then 'if read only, file was changed AT LAST! Now make it back read-only
                     CheckReadOnly(OpenFileDialog1.FileName, False)
                 End If
@@ -235,29 +235,26 @@ Partial Public Class Form1
             Else
                 StatusStrip.Visible = True
             End If
-            Dim BrownStyle As SolidBrush = New SolidBrush(Color.FromArgb(81, 139, 55))
+            Dim GreenStyle As SolidBrush = New SolidBrush(Color.FromArgb(81, 139, 55))
             Dim GrayStyle As SolidBrush = New SolidBrush(Color.FromArgb(155, 155, 155))
             Dim MagentaStyle As SolidBrush = New SolidBrush(Color.FromArgb(255, 0, 151))
             Dim MaroonStyle As SolidBrush = New SolidBrush(Color.FromArgb(169, 83, 5))
             Dim RedStyle As SolidBrush = New SolidBrush(Color.FromArgb(231, 76, 60))
             Dim BlueStyle As SolidBrush = New SolidBrush(Color.FromArgb(75, 100, 214))
             Dim BlackStyle As SolidBrush = New SolidBrush(Color.FromArgb(29, 29, 29))
-            Dim BlueBoldStyle As SolidBrush = New SolidBrush(Color.FromArgb(185, 29, 71))
+            Dim BrownStyle As SolidBrush = New SolidBrush(Color.FromArgb(185, 29, 71))
             'Assign all the custom colors you set in the syntax highlighter, this is just default settings
             RichTextBox1.SyntaxHighlighter.GrayStyle = New TextStyle(GrayStyle, Nothing, FontStyle.Regular)
-            ' The brush names do not match the slots they fill. GreenStyle takes the (81,139,55)
-            ' brush, BrownStyle takes the brush named BlueBoldStyle, and BlueBoldStyle shares
-            ' BlueStyle's brush, only in bold.
-            RichTextBox1.SyntaxHighlighter.GreenStyle = New TextStyle(BrownStyle, Nothing, FontStyle.Regular)
+            RichTextBox1.SyntaxHighlighter.GreenStyle = New TextStyle(GreenStyle, Nothing, FontStyle.Regular)
             RichTextBox1.SyntaxHighlighter.MagentaStyle = New TextStyle(MagentaStyle, Nothing, FontStyle.Regular)
             RichTextBox1.SyntaxHighlighter.MaroonStyle = New TextStyle(MaroonStyle, Nothing, FontStyle.Regular)
             RichTextBox1.SyntaxHighlighter.RedStyle = New TextStyle(RedStyle, Nothing, FontStyle.Regular)
             RichTextBox1.SyntaxHighlighter.BlackStyle = New TextStyle(BlackStyle, Nothing, FontStyle.Regular)
+            ' BlueBoldStyle shares BlueStyle's brush, only in bold.
             RichTextBox1.SyntaxHighlighter.BlueBoldStyle = New TextStyle(BlueStyle, Nothing, FontStyle.Bold)
             RichTextBox1.SyntaxHighlighter.BlueStyle = New TextStyle(BlueStyle, Nothing, FontStyle.Regular)
-            RichTextBox1.SyntaxHighlighter.BrownStyle = New TextStyle(BlueBoldStyle, Nothing, FontStyle.Regular)
-            Dim attributeStyle = New TextStyle(Nothing, Nothing, FontStyle.Bold)
-            RichTextBox1.SyntaxHighlighter.AttributeStyle = attributeStyle
+            RichTextBox1.SyntaxHighlighter.BrownStyle = New TextStyle(BrownStyle, Nothing, FontStyle.Regular)
+            RichTextBox1.SyntaxHighlighter.AttributeStyle = New TextStyle(Nothing, Nothing, FontStyle.Bold)
             ' Runs after all styles are assigned, so any text already in the editor is recolored
             ' with them.
             RichTextBox1.SyntaxHighlighter.HighlightSyntax(RichTextBox1.Language, RichTextBox1.Range)
@@ -332,12 +329,12 @@ Partial Public Class Form1
                         ' encoding detection as the open dialog.
                         Dim fileEncoding As Encoding = GetFileEncoding(My.Application.CommandLineArgs.Item(0))
                         RichTextBox1.OpenBindingFile(My.Application.CommandLineArgs.Item(0), fileEncoding)
-                        Me.Text = IO.Path.GetFileName(My.Application.CommandLineArgs.Item(0)).ToString & " - Note"
-                        LastPath = My.Application.CommandLineArgs.Item(0).ToString
-                        OpenFileDialog1.FileName = My.Application.CommandLineArgs.Item(0).ToString
-                        SaveFileDialog1.FileName = My.Application.CommandLineArgs.Item(0).ToString
+                        Me.Text = IO.Path.GetFileName(My.Application.CommandLineArgs.Item(0)) & " - Note"
+                        LastPath = My.Application.CommandLineArgs.Item(0)
+                        OpenFileDialog1.FileName = My.Application.CommandLineArgs.Item(0)
+                        SaveFileDialog1.FileName = My.Application.CommandLineArgs.Item(0)
                         SplashScreen1.lblStatus.Text = "Done"
-                        FileProps = IO.File.GetAttributes(My.Application.CommandLineArgs.Item(0).ToString)
+                        FileProps = IO.File.GetAttributes(My.Application.CommandLineArgs.Item(0))
                         Dim extension As String = System.IO.Path.GetExtension(My.Application.CommandLineArgs.Item(0))
                         extension = extension.ToLower()
                         ' Same extension-to-index table as in btnOpenFile_Click. Both must change

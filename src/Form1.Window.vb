@@ -94,7 +94,7 @@ Partial Public Class Form1
                                     wParam = HTTOPLEFT ' so lParam will be top-left corner
                                     resizeDir = Cursors.PanSE
                                 Case Me.Height - 4 To Me.Height - 1 'bottom-corner
-                                    wParam = 16 'so lParam will be bottom-left corner
+                                    wParam = HTBOTTOMLEFT 'so lParam will be bottom-left corner
                                     resizeDir = Cursors.PanNE
                                 Case Else
                                     wParam = HTLEFT ' so lParam won't be a corner (it's just the left edge)
@@ -134,7 +134,7 @@ Partial Public Class Form1
                     Application.DoEvents()
                     ' Outside the band, the press is sent on as a non-client press, so the system
                     ' drags the whole borderless window.
-                    Dim captionMsg As Message = Message.Create(Me.Handle, WM_NCLBUTTONDOWN, New System.IntPtr(2), System.IntPtr.Zero)
+                    Dim captionMsg As Message = Message.Create(Me.Handle, WM_NCLBUTTONDOWN, New System.IntPtr(HTCAPTION), System.IntPtr.Zero)
                     Me.DefWndProc(captionMsg)
                 End If
             End If

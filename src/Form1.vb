@@ -182,7 +182,7 @@ Partial Public Class Form1
                 If IsCtrlA = True Then
 
 
-                    If RichTextBox1.Text.Count < 9223372036854775807 Then
+                    If RichTextBox1.Text.Count < Long.MaxValue Then
                         lblSelection.Text = "Selected " + RichTextBox1.Text.Count.ToString() + " of " + RichTextBox1.Text.Count.ToString()
                         ' An empty selection compares equal to Nothing, so the "of" form only
                         ' appears when something is selected and the text has words.
@@ -202,7 +202,7 @@ Partial Public Class Form1
                     If SelectionCount = Nothing Then
                         lblSelection.Text = "Selected " + RichTextBox1.SelectedText.Count().ToString() + " of " + count.ToString()
                     Else
-                        lblSelection.Text = "Selected " + SelectionCount.ToString() + " of " + count.ToString()
+                        lblSelection.Text = "Selected " + SelectionCount + " of " + count.ToString()
                     End If
 
                     If RichTextBox1.SelectedText <> Nothing AndAlso _count <> 0 Then
@@ -284,7 +284,7 @@ Partial Public Class Form1
             ' so an empty LastPath also opens the save dialog.
             If LastPath = Nothing Then
                 If IsThemeDefault = True Then
-                    StatusStrip.BackColor = Color.FromArgb(CInt(CByte(104)), CInt(CByte(33)), CInt(CByte(122)))
+                    StatusStrip.BackColor = Color.FromArgb(104, 33, 122)
                 End If
                 lblStatus.Text = "Busy..."
                 If (SaveFileDialog1.ShowDialog() = DialogResult.OK) Then
@@ -304,13 +304,13 @@ Partial Public Class Form1
                         lblStatus.Text = "Error. Error Code - ERR_SAVFL_DLG"
                         MsgBoxX("Error occurred. Error Code - ERR_SAVFL_DLG. Error Message: " + ex.Message, "Error", MessageBoxXButtons.OK, MessageBoxXIcon.Error, 0.17D, 0.17D)
                         If IsThemeDefault = True Then
-                            StatusStrip.BackColor = Color.FromArgb(CInt(CByte(0)), CInt(CByte(122)), CInt(CByte(204)))
+                            StatusStrip.BackColor = Color.FromArgb(0, 122, 204)
                         End If
                     End Try
 
                 Else
                     If IsThemeDefault = True Then
-                        StatusStrip.BackColor = Color.FromArgb(CInt(CByte(0)), CInt(CByte(122)), CInt(CByte(204)))
+                        StatusStrip.BackColor = Color.FromArgb(0, 122, 204)
                     End If
                     lblStatus.Text = "Save Cancelled"
                 End If
@@ -330,7 +330,7 @@ Partial Public Class Form1
                         Me.Text = Me.Text.Replace("*", "")
                         ' Orange marks a finished save on the default theme.
                         If IsThemeDefault = True Then
-                            StatusStrip.BackColor = Color.FromArgb(CInt(CByte(202)), CInt(CByte(81)), CInt(CByte(0)))
+                            StatusStrip.BackColor = Color.FromArgb(202, 81, 0)
                         End If
                     Else
                         ' A read-only file is never overwritten. The save is sent to Save As

@@ -42,13 +42,12 @@ Public Class SaveInfo
     End Function
     Private Sub SaveInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         txtFileLoc.Text = FileLocation
-        lblType.Text = GetFileExtType(Path.GetExtension(FileLocation).ToString)
+        lblType.Text = GetFileExtType(Path.GetExtension(FileLocation))
         RichTextBox1.Text = Inf.Attributes.ToString
         lblSize.Text = Inf.Length.ToString("N1", CultureInfo.InvariantCulture) & " bytes"
         lblNSize.Text = "Calculating Size..."
         CalculateNewfileSize()
-        Dim A As Long
-        A = NInf.Length - Inf.Length + 1L
+        Dim A As Long = NInf.Length - Inf.Length + 1L
         lblISize.Text = lblISize.Text.Replace("x", A.ToString("N1", CultureInfo.InvariantCulture))
     End Sub
     Public Function CalculateNewfileSize()
@@ -58,9 +57,8 @@ Public Class SaveInfo
         TempFileWriter.Close()
         Dim Info As New FileInfo(FileLocation)
         File.SetAttributes(My.Computer.FileSystem.SpecialDirectories.Temp & "/" & FileN & ".tmp", Info.Attributes)
-        Dim InfoN As New FileInfo(My.Computer.FileSystem.SpecialDirectories.Temp & "/" & FileN & ".tmp")
-        NInf = InfoN
-        lblNSize.Text = Str(InfoN.Length + 1L) & " bytes"
+        NInf = New FileInfo(My.Computer.FileSystem.SpecialDirectories.Temp & "/" & FileN & ".tmp")
+        lblNSize.Text = Str(NInf.Length + 1L) & " bytes"
         ' The copied attributes may include read-only, which Delete refuses.
         File.SetAttributes(My.Computer.FileSystem.SpecialDirectories.Temp & "/" & FileN & ".tmp", FileAttributes.Normal)
         File.Delete(My.Computer.FileSystem.SpecialDirectories.Temp & "/" & FileN & ".tmp")
